@@ -1,0 +1,252 @@
+Imports System.IO
+Imports DevComponents.DotNetBar
+Imports System_Ninja.UI
+
+Public Class Form1
+
+    Dim trd As System.Threading.Thread
+    Dim downloading_now As Boolean = False
+
+    Private Sub Form1_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+
+        pnlBG.AutoScroll = True
+
+        translate_external_form(Me)
+
+        If IO.Directory.Exists(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\Registry Cleaner") Then
+            btnRegistryCleaner.Text = get_string("Installed")
+            btnRegistryCleaner.Enabled = False
+        End If
+
+        If IO.Directory.Exists(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\NinjaScript Editor") Then
+            btnEditor.Text = get_string("Installed")
+            btnEditor.Enabled = False
+        End If
+
+        If IO.Directory.Exists(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\FileAnalyzr") Then
+            btnFileAnalyzr.Text = get_string("Installed")
+            btnFileAnalyzr.Enabled = False
+        End If
+
+        If IO.Directory.Exists(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\Windows Service Manager") Then
+            btnServiceManager.Text = get_string("Installed")
+            btnServiceManager.Enabled = False
+        End If
+
+    End Sub
+
+    Private Sub btnRegistryCleaner_Click(sender As System.Object, e As System.EventArgs) Handles btnRegistryCleaner.Click
+
+        trd = New Threading.Thread(AddressOf download_plugin)
+        trd.IsBackground = True
+        trd.Start("registrycleaner")
+
+        Me.Cursor = Cursors.WaitCursor
+
+        btnRegistryCleaner.Enabled = False
+        btnEditor.Enabled = False
+        btnFileAnalyzr.Enabled = False
+        btnServiceManager.Enabled = False
+
+        downloading_now = True
+        Do Until downloading_now = False
+            Threading.Thread.Sleep(50)
+            Application.DoEvents()
+        Loop
+
+        Me.Cursor = Cursors.Default
+
+        btnRegistryCleaner.Enabled = True
+
+        If btnFileAnalyzr.Text <> get_string("Installed") Then
+            btnFileAnalyzr.Enabled = True
+        End If
+
+        If btnEditor.Text <> get_string("Installed") Then
+            btnEditor.Enabled = True
+        End If
+
+        If btnServiceManager.Text <> get_string("Installed") Then
+            btnServiceManager.Enabled = True
+        End If
+
+        If IO.File.Exists(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\Registry Cleaner\registrycleaner.ninjaplugin.dll") Then
+            btnRegistryCleaner.Text = get_string("Installed")
+            btnRegistryCleaner.Enabled = False
+            reset_plugins_selection()
+        End If
+
+    End Sub
+
+    Private Sub download_plugin(ByVal plugin As String)
+
+        Try
+            If plugin = "registrycleaner" Then
+                IO.Directory.CreateDirectory(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\Registry Cleaner\")
+                My.Computer.Network.DownloadFile("http://files.pluginhost.example/updates/systemninja/plugins/RegistryCleaner/RegistryCleaner.ninjaplugin.dll", Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\Registry Cleaner\RegistryCleaner.ninjaplugin.dll")
+                My.Computer.Network.DownloadFile("http://files.pluginhost.example/updates/systemninja/plugins/RegistryCleaner/RegistryCleaner.ninjaplugin.png", Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\Registry Cleaner\RegistryCleaner.ninjaplugin.png")
+            End If
+
+            If plugin = "ninjascripteditor" Then
+                IO.Directory.CreateDirectory(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\NinjaScript Editor\")
+                My.Computer.Network.DownloadFile("http://files.pluginhost.example/updates/systemninja/plugins/NinjaScriptEditor/NinjaScriptEditor.ninjaplugin.dll", Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\NinjaScript Editor\NinjaScriptEditor.ninjaplugin.dll")
+                My.Computer.Network.DownloadFile("http://files.pluginhost.example/updates/systemninja/plugins/NinjaScriptEditor/NinjaScriptEditor.ninjaplugin.png", Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\NinjaScript Editor\NinjaScriptEditor.ninjaplugin.png")
+                My.Computer.Network.DownloadFile("http://files.pluginhost.example/updates/systemninja/plugins/NinjaScriptEditor/ninjascript.html", Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\NinjaScript Editor\ninjascript.html")
+            End If
+
+            If plugin = "fileanalyzr" Then
+                IO.Directory.CreateDirectory(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\FileAnalyzr\")
+                My.Computer.Network.DownloadFile("http://files.pluginhost.example/updates/systemninja/plugins/FileAnalyzr/FileAnalyzr.ninjaplugin.dll", Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\FileAnalyzr\FileAnalyzr.ninjaplugin.dll")
+                My.Computer.Network.DownloadFile("http://files.pluginhost.example/updates/systemninja/plugins/FileAnalyzr/FileAnalyzr.ninjaplugin.png", Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\FileAnalyzr\FileAnalyzr.ninjaplugin.png")
+            End If
+
+            If plugin = "servicemanager" Then
+                IO.Directory.CreateDirectory(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\Windows Service Manager\")
+                My.Computer.Network.DownloadFile("http://files.pluginhost.example/updates/systemninja/plugins/Windows%20Service%20Manager/WindowsServiceManager.ninjaplugin.dll", Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\Windows Service Manager\WindowsServiceManager.ninjaplugin.dll")
+                My.Computer.Network.DownloadFile("http://files.pluginhost.example/updates/systemninja/plugins/Windows%20Service%20Manager/WindowsServiceManager.ninjaplugin.png", Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\Windows Service Manager\WindowsServiceManager.ninjaplugin.png")
+            End If
+
+        Catch ex As Exception
+            MessageBoxEx.Show(ex.Message)
+        End Try
+
+        downloading_now = False
+
+    End Sub
+
+    Private Function get_string(ByVal str As String) As String
+
+        Return plugin_call_string(str)
+
+    End Function
+
+    Private Sub btnEditor_Click(sender As System.Object, e As System.EventArgs) Handles btnEditor.Click
+
+        trd = New Threading.Thread(AddressOf download_plugin)
+        trd.IsBackground = True
+        trd.Start("ninjascripteditor")
+
+        Me.Cursor = Cursors.WaitCursor
+
+        btnRegistryCleaner.Enabled = False
+        btnEditor.Enabled = False
+        btnFileAnalyzr.Enabled = False
+        btnServiceManager.Enabled = False
+
+        downloading_now = True
+        Do Until downloading_now = False
+            Threading.Thread.Sleep(50)
+            Application.DoEvents()
+        Loop
+
+        Me.Cursor = Cursors.Default
+
+        If btnRegistryCleaner.Text <> get_string("Installed") Then
+            btnRegistryCleaner.Enabled = True
+        End If
+
+        If btnFileAnalyzr.Text <> get_string("Installed") Then
+            btnFileAnalyzr.Enabled = True
+        End If
+
+        If btnServiceManager.Text <> get_string("Installed") Then
+            btnServiceManager.Enabled = True
+        End If
+
+        btnEditor.Enabled = True
+
+        If IO.File.Exists(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\NinjaScript Editor\NinjaScriptEditor.ninjaplugin.dll") Then
+            btnEditor.Text = get_string("Installed")
+            btnEditor.Enabled = False
+            reset_plugins_selection()
+        End If
+
+    End Sub
+
+    Private Sub btnFileAnalyzr_Click(sender As System.Object, e As System.EventArgs) Handles btnFileAnalyzr.Click
+
+        trd = New Threading.Thread(AddressOf download_plugin)
+        trd.IsBackground = True
+        trd.Start("fileanalyzr")
+
+        Me.Cursor = Cursors.WaitCursor
+
+        btnRegistryCleaner.Enabled = False
+        btnEditor.Enabled = False
+        btnFileAnalyzr.Enabled = False
+        btnServiceManager.Enabled = False
+
+        downloading_now = True
+        Do Until downloading_now = False
+            Threading.Thread.Sleep(50)
+            Application.DoEvents()
+        Loop
+
+        Me.Cursor = Cursors.Default
+
+        If btnRegistryCleaner.Text <> get_string("Installed") Then
+            btnRegistryCleaner.Enabled = True
+        End If
+
+        If btnEditor.Text <> get_string("Installed") Then
+            btnEditor.Enabled = True
+        End If
+
+        If btnServiceManager.Text <> get_string("Installed") Then
+            btnServiceManager.Enabled = True
+        End If
+
+        btnFileAnalyzr.Enabled = True
+
+        If IO.File.Exists(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\FileAnalyzr\FileAnalyzr.ninjaplugin.dll") Then
+            btnFileAnalyzr.Text = get_string("Installed")
+            btnFileAnalyzr.Enabled = False
+            reset_plugins_selection()
+        End If
+
+    End Sub
+
+    Private Sub btnServiceManager_Click(sender As System.Object, e As System.EventArgs) Handles btnServiceManager.Click
+
+        trd = New Threading.Thread(AddressOf download_plugin)
+        trd.IsBackground = True
+        trd.Start("servicemanager")
+
+        Me.Cursor = Cursors.WaitCursor
+
+        btnRegistryCleaner.Enabled = False
+        btnEditor.Enabled = False
+        btnFileAnalyzr.Enabled = False
+        btnServiceManager.Enabled = False
+
+        downloading_now = True
+        Do Until downloading_now = False
+            Threading.Thread.Sleep(50)
+            Application.DoEvents()
+        Loop
+
+        Me.Cursor = Cursors.Default
+
+        If btnRegistryCleaner.Text <> get_string("Installed") Then
+            btnRegistryCleaner.Enabled = True
+        End If
+
+        If btnEditor.Text <> get_string("Installed") Then
+            btnEditor.Enabled = True
+        End If
+
+        If btnFileAnalyzr.Text <> get_string("Installed") Then
+            btnFileAnalyzr.Enabled = True
+        End If
+
+        btnServiceManager.Enabled = True
+
+        If IO.File.Exists(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\Windows Service Manager\WindowsServiceManager.ninjaplugin.dll") Then
+            btnServiceManager.Text = get_string("Installed")
+            btnServiceManager.Enabled = False
+            reset_plugins_selection()
+        End If
+
+    End Sub
+
+End Class
