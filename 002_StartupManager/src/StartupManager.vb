@@ -65,7 +65,7 @@ Public Class StartupManager
                 If fil.EndsWith("desktop.ini") Then Continue For
                 ' Only the file name is kept. The remove handler rebuilds the full path from the
                 ' same folder.
-                Dim pureName As String = fil.Replace(Location & "\", "")
+                Dim pureName As String = Path.GetFileName(fil)
                 str(0) = pureName
                 str(1) = translate_string("User Startup")
                 ' str(2) is only assigned here for .lnk files.
@@ -79,7 +79,7 @@ Public Class StartupManager
         If Directory.Exists(Location) Then
             For Each fil As String In My.Computer.FileSystem.GetFiles(Location, FileIO.SearchOption.SearchTopLevelOnly)
                 If fil.EndsWith("desktop.ini") Then Continue For
-                Dim pureName As String = fil.Replace(Location & "\", "")
+                Dim pureName As String = Path.GetFileName(fil)
                 str(0) = pureName
                 str(1) = translate_string("Common Startup")
                 str(2) = translate_string("Data not available")

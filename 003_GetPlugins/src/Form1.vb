@@ -70,7 +70,7 @@ Public Class Form1
             btnServiceManager.Enabled = True
         End If
 
-        If IO.File.Exists(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\Registry Cleaner\registrycleaner.ninjaplugin.dll") Then
+        If IO.File.Exists(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\Registry Cleaner\RegistryCleaner.ninjaplugin.dll") Then
             btnRegistryCleaner.Text = get_string("Installed")
             btnRegistryCleaner.Enabled = False
             reset_plugins_selection()

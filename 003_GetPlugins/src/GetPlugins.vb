@@ -43,7 +43,7 @@ Public Class GetPlugins
         If btnFileAnalyzr.Text <> get_string("Installed") Then btnFileAnalyzr.Enabled = True
         If btnServiceManager.Text <> get_string("Installed") Then btnServiceManager.Enabled = True
 
-        If File.Exists(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\Registry Cleaner\registrycleaner.ninjaplugin.dll") Then
+        If File.Exists(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\Registry Cleaner\RegistryCleaner.ninjaplugin.dll") Then
             btnRegistryCleaner.Text = get_string("Installed")
             btnRegistryCleaner.Enabled = False
             reset_plugins_selection()

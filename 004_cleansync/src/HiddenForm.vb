@@ -74,7 +74,7 @@ Public Class HiddenForm
                 End While
                 myStream.Close()
                 bw.Close()
-                currentscript_names.Add(ScriptsDir & "\" & newScriptName)
+                currentscript_names.Add(Path.Combine(ScriptsDir, newScriptName))
                 parsedLine = sr.ReadLine()
                 Application.DoEvents()
             End While
