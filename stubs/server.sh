@@ -6,7 +6,9 @@
 here=$(cd "$(dirname "$0")" && pwd)
 pidfile=/tmp/standin-server.pid
 stop() {
-    [ -f "$pidfile" ] && kill "$(cat "$pidfile")" 2>/dev/null
+    [ -f "$pidfile" ] || return 0
+    kill "$(cat "$pidfile")" 2> /dev/null
+    while kill -0 "$(cat "$pidfile")" 2> /dev/null; do sleep 0.1; done
     rm -f "$pidfile"
 }
 case "${1:-start}" in
