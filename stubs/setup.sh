@@ -6,7 +6,10 @@ fi
 export MONO_IOMAP=all
 if [ -z "${DISPLAY:-}" ]; then
     export DISPLAY=:99
-    [ -e /tmp/.X11-unix/X99 ] || { Xvfb :99 -screen 0 1024x768x24 > /dev/null 2>&1 & }
-    for _ in $(seq 50); do [ -e /tmp/.X11-unix/X99 ] && break; sleep 0.1; done
+    if ! kill -0 $(cat /tmp/.X99-lock 2> /dev/null) 2> /dev/null; then
+        rm -f /tmp/.X11-unix/X99
+        Xvfb :99 -screen 0 1024x768x24 > /dev/null 2>&1 &
+        for _ in $(seq 50); do [ -e /tmp/.X11-unix/X99 ] && break; sleep 0.1; done
+    fi
 fi
 mkdir -p /etc/mono/registry/LocalMachine/software/microsoft/windows/currentversion/run
