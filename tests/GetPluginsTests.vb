@@ -20,8 +20,11 @@ Public Class GetPluginsTests
     End Function
 
     <Fact>
-    Public Sub A_plugin_whose_folder_exists_shows_installed_on_opening()
+    Public Sub A_plugin_whose_library_exists_shows_installed_on_opening_and_an_empty_folder_does_not()
         Directory.CreateDirectory(Path.Combine(Plugins, "FileAnalyzr"))
+        File.WriteAllText(Path.Combine(Plugins, "FileAnalyzr", "FileAnalyzr.ninjaplugin.dll"), "")
+        ' What a failed download leaves behind
+        Directory.CreateDirectory(Path.Combine(Plugins, "Registry Cleaner"))
         Using screen As New Global.GetPlugins.GetPlugins()
             screen.Show()
             Assert.Equal("Installed", Find(screen, "btnFileAnalyzr").Text)

@@ -13,22 +13,22 @@ Public Class Form1
 
         translate_external_form(Me)
 
-        If IO.Directory.Exists(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\Registry Cleaner") Then
+        If IO.File.Exists(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\Registry Cleaner\RegistryCleaner.ninjaplugin.dll") Then
             btnRegistryCleaner.Text = get_string("Installed")
             btnRegistryCleaner.Enabled = False
         End If
 
-        If IO.Directory.Exists(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\NinjaScript Editor") Then
+        If IO.File.Exists(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\NinjaScript Editor\NinjaScriptEditor.ninjaplugin.dll") Then
             btnEditor.Text = get_string("Installed")
             btnEditor.Enabled = False
         End If
 
-        If IO.Directory.Exists(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\FileAnalyzr") Then
+        If IO.File.Exists(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\FileAnalyzr\FileAnalyzr.ninjaplugin.dll") Then
             btnFileAnalyzr.Text = get_string("Installed")
             btnFileAnalyzr.Enabled = False
         End If
 
-        If IO.Directory.Exists(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\Windows Service Manager") Then
+        If IO.File.Exists(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\Windows Service Manager\WindowsServiceManager.ninjaplugin.dll") Then
             btnServiceManager.Text = get_string("Installed")
             btnServiceManager.Enabled = False
         End If
@@ -37,6 +37,7 @@ Public Class Form1
 
     Private Sub btnRegistryCleaner_Click(sender As System.Object, e As System.EventArgs) Handles btnRegistryCleaner.Click
 
+        downloading_now = True
         trd = New Threading.Thread(AddressOf download_plugin)
         trd.IsBackground = True
         trd.Start("registrycleaner")
@@ -48,7 +49,6 @@ Public Class Form1
         btnFileAnalyzr.Enabled = False
         btnServiceManager.Enabled = False
 
-        downloading_now = True
         Do Until downloading_now = False
             Threading.Thread.Sleep(50)
             Application.DoEvents()
@@ -122,6 +122,7 @@ Public Class Form1
 
     Private Sub btnEditor_Click(sender As System.Object, e As System.EventArgs) Handles btnEditor.Click
 
+        downloading_now = True
         trd = New Threading.Thread(AddressOf download_plugin)
         trd.IsBackground = True
         trd.Start("ninjascripteditor")
@@ -133,7 +134,6 @@ Public Class Form1
         btnFileAnalyzr.Enabled = False
         btnServiceManager.Enabled = False
 
-        downloading_now = True
         Do Until downloading_now = False
             Threading.Thread.Sleep(50)
             Application.DoEvents()
@@ -165,6 +165,7 @@ Public Class Form1
 
     Private Sub btnFileAnalyzr_Click(sender As System.Object, e As System.EventArgs) Handles btnFileAnalyzr.Click
 
+        downloading_now = True
         trd = New Threading.Thread(AddressOf download_plugin)
         trd.IsBackground = True
         trd.Start("fileanalyzr")
@@ -176,7 +177,6 @@ Public Class Form1
         btnFileAnalyzr.Enabled = False
         btnServiceManager.Enabled = False
 
-        downloading_now = True
         Do Until downloading_now = False
             Threading.Thread.Sleep(50)
             Application.DoEvents()
@@ -208,6 +208,7 @@ Public Class Form1
 
     Private Sub btnServiceManager_Click(sender As System.Object, e As System.EventArgs) Handles btnServiceManager.Click
 
+        downloading_now = True
         trd = New Threading.Thread(AddressOf download_plugin)
         trd.IsBackground = True
         trd.Start("servicemanager")
@@ -219,7 +220,6 @@ Public Class Form1
         btnFileAnalyzr.Enabled = False
         btnServiceManager.Enabled = False
 
-        downloading_now = True
         Do Until downloading_now = False
             Threading.Thread.Sleep(50)
             Application.DoEvents()

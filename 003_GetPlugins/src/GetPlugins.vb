@@ -7,23 +7,24 @@ Public Class GetPlugins
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         pnlBG.AutoScroll = True
         translate_form(Me)
-        If Directory.Exists(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\Registry Cleaner") Then
+        If File.Exists(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\Registry Cleaner\RegistryCleaner.ninjaplugin.dll") Then
             btnRegistryCleaner.Text = get_string("Installed")
             btnRegistryCleaner.Enabled = False
         End If
 
-        If Directory.Exists(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\FileAnalyzr") Then
+        If File.Exists(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\FileAnalyzr\FileAnalyzr.ninjaplugin.dll") Then
             btnFileAnalyzr.Text = get_string("Installed")
             btnFileAnalyzr.Enabled = False
         End If
 
-        If Directory.Exists(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\Windows Service Manager") Then
+        If File.Exists(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) + "\plugins\Windows Service Manager\WindowsServiceManager.ninjaplugin.dll") Then
             btnServiceManager.Text = get_string("Installed")
             btnServiceManager.Enabled = False
         End If
     End Sub
 
     Private Sub btnRegistryCleaner_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRegistryCleaner.Click
+        downloading_now = True
         trd = New Threading.Thread(AddressOf download_plugin)
         trd.IsBackground = True
         trd.Start("registrycleaner")
@@ -31,7 +32,6 @@ Public Class GetPlugins
         btnRegistryCleaner.Enabled = False
         btnFileAnalyzr.Enabled = False
         btnServiceManager.Enabled = False
-        downloading_now = True
 
         While downloading_now = True
             Threading.Thread.Sleep(50)
@@ -85,6 +85,7 @@ Public Class GetPlugins
     End Function
 
     Private Sub btnFileAnalyzr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFileAnalyzr.Click
+        downloading_now = True
         trd = New Threading.Thread(AddressOf download_plugin)
         trd.IsBackground = True
         trd.Start("fileanalyzr")
@@ -92,7 +93,6 @@ Public Class GetPlugins
         btnRegistryCleaner.Enabled = False
         btnFileAnalyzr.Enabled = False
         btnServiceManager.Enabled = False
-        downloading_now = True
 
         While downloading_now = True
             Threading.Thread.Sleep(50)
@@ -111,6 +111,7 @@ Public Class GetPlugins
     End Sub
 
     Private Sub btnServiceManager_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnServiceManager.Click
+        downloading_now = True
         trd = New Threading.Thread(AddressOf download_plugin)
         trd.IsBackground = True
         trd.Start("servicemanager")
@@ -118,7 +119,6 @@ Public Class GetPlugins
         btnRegistryCleaner.Enabled = False
         btnFileAnalyzr.Enabled = False
         btnServiceManager.Enabled = False
-        downloading_now = True
 
         While downloading_now = True
             Threading.Thread.Sleep(50)
