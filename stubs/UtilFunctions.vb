@@ -20,7 +20,8 @@ Namespace System.Ninja.Utilities
         End Function
 
         ''' <summary>
-        ''' AES with a key and IV derived from pass (SHA-256 and MD5 of it); the result is Base64.
+        ''' AES with a key and IV derived from pass (SHA-256 and MD5 of it); the result is hexadecimal,
+        ''' as its caller puts it into a file name.
         ''' </summary>
         Public Function AES_Encrypt(ByVal text As String, ByVal pass As String) As String
             Dim passBytes() As Byte = Encoding.UTF8.GetBytes(pass)
@@ -28,7 +29,7 @@ Namespace System.Ninja.Utilities
                 aes.Key = SHA256.Create().ComputeHash(passBytes)
                 aes.IV = MD5.Create().ComputeHash(passBytes)
                 Dim plain() As Byte = Encoding.UTF8.GetBytes(text)
-                Return Convert.ToBase64String(aes.CreateEncryptor().TransformFinalBlock(plain, 0, plain.Length))
+                Return BitConverter.ToString(aes.CreateEncryptor().TransformFinalBlock(plain, 0, plain.Length)).Replace("-", "")
             End Using
         End Function
 

@@ -1,7 +1,8 @@
-# Sourced by stubs/start.sh and tests/run.sh: installs what a new machine lacks (Mono, Xvfb), gives
-# the programs a display, and makes in Mono's registry the Run key that every Windows has.
-if ! command -v mono > /dev/null || ! command -v Xvfb > /dev/null; then
-    apt-get update && DEBIAN_FRONTEND=noninteractive apt-get install -y mono-complete xvfb || exit 1
+# Sourced by stubs/start.sh and tests/run.sh: installs what a new machine lacks (Mono, Xvfb, and
+# xwininfo for the tests), gives the programs a display, and makes in Mono's registry the Run key
+# that every Windows has.
+if ! command -v mono > /dev/null || ! command -v Xvfb > /dev/null || ! command -v xwininfo > /dev/null; then
+    apt-get update && DEBIAN_FRONTEND=noninteractive apt-get install -y mono-complete xvfb x11-utils || exit 1
 fi
 export MONO_IOMAP=all
 if [ -z "${DISPLAY:-}" ]; then

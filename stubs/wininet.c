@@ -6,7 +6,7 @@
 #include <sys/socket.h>
 #include <unistd.h>
 
-int InternetCheckConnectionA(const char *url, long flags, long reserved)
+int InternetCheckConnectionA(const char *url, unsigned int flags, unsigned int reserved)
 {
     char host[256] = "", port[16] = "80";
     const char *start = strstr(url, "://");

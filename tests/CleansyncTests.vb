@@ -22,23 +22,38 @@ Public Class CleansyncTests
     Public Sub Dispose() Implements IDisposable.Dispose
         If Directory.Exists(Scripts) Then Directory.Delete(Scripts, True)
         File.Delete(Manifest)
+        For Each stat As String In Directory.GetFiles(Bin, "*.stat")
+            File.Delete(stat)
+        Next
     End Sub
 
     ''' <summary>
-    ''' Runs cleansync.exe with the switch, and gives what it wrote to standard output. After its
-    ''' balloon, Mono's NotifyIcon may crash in its finalizer once End has closed the display, so
-    ''' that run's exit code is not checked.
+    ''' Runs cleansync.exe with the switch, calls whileRunning as it starts, and gives what it wrote
+    ''' to standard output once it has ended by itself, within a minute.
     ''' </summary>
-    Private Function Cleansync(ByVal switch As String, Optional ByVal exitCodeChecked As Boolean = True) As String
+    Private Function Cleansync(ByVal switch As String, Optional ByVal whileRunning As Action(Of Process) = Nothing) As String
         Dim start As New ProcessStartInfo("mono", "cleansync.exe " & switch) With {
             .WorkingDirectory = Bin, .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
         start.EnvironmentVariables("TMPDIR") = Temp
         Using program As Process = Process.Start(start)
-            Dim output As String = program.StandardOutput.ReadToEnd()
-            program.StandardError.ReadToEnd()
-            Assert.True(program.WaitForExit(60000))
-            If exitCodeChecked Then Assert.Equal(0, program.ExitCode)
-            Return output
+            Dim output As Task(Of String) = program.StandardOutput.ReadToEndAsync()
+            program.StandardError.ReadToEndAsync()
+            Try
+                whileRunning?.Invoke(program)
+                Assert.True(program.WaitForExit(60000))
+            Finally
+                If Not program.HasExited Then program.Kill()
+            End Try
+            Assert.Equal(0, program.ExitCode)
+            Return output.Result
+        End Using
+    End Function
+
+    ''' <summary>Whether the display shows the balloon of a check that found no newer version (xwininfo lists it by its text).</summary>
+    Private Shared Function NoUpdateBalloonShown() As Boolean
+        Dim start As New ProcessStartInfo("xwininfo", "-root -tree") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Using xwininfo As Process = Process.Start(start)
+            Return xwininfo.StandardOutput.ReadToEnd().Contains("""You already have the latest version.""")
         End Using
     End Function
 
@@ -77,7 +92,30 @@ Public Class CleansyncTests
         Served.Put("updates/systemninja/version.tag", "02030700")
         Assert.Contains("A new version is available.", Cleansync("/MANUALUPDATE"))
         Served.Put("updates/systemninja/version.tag", "02030600")
-        Assert.Equal("", Cleansync("/MANUALUPDATE", False))
+        Assert.Equal("", Cleansync("/MANUALUPDATE",
+            Sub(program)
+                Do Until NoUpdateBalloonShown() OrElse program.HasExited
+                    Threading.Thread.Sleep(50)
+                Loop
+                Threading.Thread.Sleep(1000)
+                Assert.True(NoUpdateBalloonShown())
+            End Sub))
+    End Sub
+
+    <Fact>
+    Public Sub Syncrules_and_the_update_check_end_when_their_download_fails()
+        File.Delete(Path.Combine(Root, "updates/systemninja/sync/systemninja.manifest"))
+        File.Delete(Path.Combine(Root, "updates/systemninja/version.tag"))
+        Cleansync("/SYNCRULES")
+        Assert.Equal("", Cleansync("/SILENTUPDATE"))
+    End Sub
+
+    <Fact>
+    Public Sub Submitstats_writes_the_statistics_file_beside_the_program()
+        Cleansync("/SUBMITSTATS")
+        Dim stat As String = Directory.GetFiles(Bin, "*.stat").Single()
+        Assert.Contains(DateTime.Today.ToString("yyyyMMdd"), Path.GetFileName(stat))
+        Assert.Contains("AppVersion=02030600", File.ReadAllLines(stat))
     End Sub
 
     <Fact>

@@ -11,7 +11,7 @@ Public Class HiddenForm
     Private util As New System.Ninja.Utilities.UtilFunctions
     Friend version_number As String = "02030600"
     Private show_negative_update_result As Boolean = False
-    Private Declare Function InternetCheckConnection Lib "wininet.dll" Alias "InternetCheckConnectionA" (ByVal lpszUrl As String, ByVal dwFlags As Long, ByVal dwReserved As Long) As Boolean
+    Private Declare Function InternetCheckConnection Lib "wininet.dll" Alias "InternetCheckConnectionA" (ByVal lpszUrl As String, ByVal dwFlags As Integer, ByVal dwReserved As Integer) As Boolean
     
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim parameter As String = Nothing
@@ -90,11 +90,13 @@ Public Class HiddenForm
             Next
             End
         Catch e As System.Exception
+            End
         End Try
     End Sub
 
     Public Sub download_version_tag()
         Try
+            File.Delete(My.Computer.FileSystem.SpecialDirectories.Temp & "\version.tag")
             Dim a_url As String = "http://content.updates.example/updates/systemninja/version.tag"
             Dim a_myRequest As WebRequest = WebRequest.Create(a_url)
             Dim a_myStream As Stream = a_myRequest.GetResponse().GetResponseStream()
@@ -115,7 +117,7 @@ Public Class HiddenForm
     End Sub
 
     Public Sub compare_versions(ByVal versionFilePath As String)
-        If Not File.Exists(versionFilePath) Then Exit Sub
+        If Not File.Exists(versionFilePath) Then End
 
         Dim sr As New StreamReader(versionFilePath)
         Dim contents As String
@@ -136,6 +138,7 @@ Public Class HiddenForm
                 If show_negative_update_result = True Then
                     NotifyIcon1.Visible = True
                     NotifyIcon1.ShowBalloonTip(350)
+                    Exit Sub
                 End If
                 End
             End If
@@ -146,7 +149,7 @@ Public Class HiddenForm
         If (InternetConnectionAvailable() = False) Then End
 
         Dim VB As New Microsoft.VisualBasic.Devices.ComputerInfo()
-        Dim bufferFilePath As String = aPath & util.AES_Encrypt(System.Environment.MachineName, "YOUR_MACHINE_KEY") & DateTime.Today & util.AES_Encrypt(System.Environment.UserName, "YOUR_USER_KEY") & ".stat", ftpServerParent As String = "shadbhcbdeshcbned" & "\"
+        Dim bufferFilePath As String = aPath & "\" & util.AES_Encrypt(System.Environment.MachineName, "YOUR_MACHINE_KEY") & DateTime.Today.ToString("yyyyMMdd") & util.AES_Encrypt(System.Environment.UserName, "YOUR_USER_KEY") & ".stat", ftpServerParent As String = "shadbhcbdeshcbned" & "\"
 
         Dim bufferFile As TextWriter = File.AppendText(bufferFilePath)
         bufferFile.WriteLine("Created=" & DateTime.Today)
@@ -158,6 +161,12 @@ Public Class HiddenForm
         bufferFile.Close()
 
         My.Computer.Network.UploadFile(bufferFilePath, ftpServerParent & Year(Today) & "\" & Month(Today) & "\", "YOUR_FTP_USER", "YOUR_FTP_PASSWORD")
+        End
+    End Sub
+
+    Private Sub NotifyIcon1_BalloonTipClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles NotifyIcon1.BalloonTipClosed, NotifyIcon1.BalloonTipClicked
+        NotifyIcon1.Visible = False
+        End
     End Sub
 
     Private Function IsInsideScriptsDir(ByVal filePath As String) As Boolean
