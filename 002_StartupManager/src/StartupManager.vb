@@ -68,8 +68,8 @@ Public Class StartupManager
                 Dim pureName As String = Path.GetFileName(fil)
                 str(0) = pureName
                 str(1) = translate_string("User Startup")
-                ' str(2) is only assigned here for .lnk files.
-                If fil.EndsWith(".lnk") Then str(2) = translate_string("Data not available")
+                ' A shortcut's target is not read; any other file is itself what starts.
+                If fil.EndsWith(".lnk") Then str(2) = translate_string("Data not available") Else str(2) = fil
                 itm = New ListViewItem(str)
                 itm.Tag = translate_string(recog.GetDetails(pureName))
                 lbStartup.Items.Add(itm)
@@ -102,6 +102,7 @@ Public Class StartupManager
             ' """C:\App\a.exe"" -min" only loses its leading quote.
             add_item(Key.GetValueNames()(i), "HKLM:Run", Key.GetValue(Key.GetValueNames()(i)).ToString.Trim(""""))
         Next
+        Key.Close()
 
         ' From here to the end of the scan, any failing statement is skipped and the next one
         ' runs. A key that does not exist leaves Key as Nothing.
@@ -113,6 +114,7 @@ Public Class StartupManager
         For i As Integer = 0 To UBound(Key.GetValueNames())
             add_item(Key.GetValueNames()(i), "HKLM:Run", Key.GetValue(Key.GetValueNames()(i)).ToString.Trim(""""))
         Next
+        Key.Close()
 
         On Error Resume Next
         Key = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
@@ -120,6 +122,7 @@ Public Class StartupManager
         For i As Integer = 0 To UBound(Key.GetValueNames())
             add_item(Key.GetValueNames()(i), "HKCU:Run", Key.GetValue(Key.GetValueNames()(i)).ToString.Trim(""""))
         Next
+        Key.Close()
 
         On Error Resume Next
         Key = Registry.CurrentUser.OpenSubKey("Software\WOW6432Node\Microsoft\Windows\CurrentVersion\Run", True)
@@ -127,6 +130,7 @@ Public Class StartupManager
         For i As Integer = 0 To UBound(Key.GetValueNames())
             add_item(Key.GetValueNames()(i), "HKCU:Run", Key.GetValue(Key.GetValueNames()(i)).ToString.Trim(""""))
         Next
+        Key.Close()
 
         '===============================================================
 
@@ -138,6 +142,7 @@ Public Class StartupManager
         For i As Integer = 0 To UBound(Key.GetValueNames())
             add_item(Key.GetValueNames()(i), "HKLM:RunOnce", Key.GetValue(Key.GetValueNames()(i)).ToString.Trim(""""))
         Next
+        Key.Close()
 
         On Error Resume Next
         Key = Registry.LocalMachine.OpenSubKey("Software\WOW6432Node\Microsoft\Windows\CurrentVersion\RunOnce", True)
@@ -145,6 +150,7 @@ Public Class StartupManager
         For i As Integer = 0 To UBound(Key.GetValueNames())
             add_item(Key.GetValueNames()(i), "HKLM:RunOnce", Key.GetValue(Key.GetValueNames()(i)).ToString.Trim(""""))
         Next
+        Key.Close()
 
         On Error Resume Next
         Key = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\RunOnce", True)
@@ -152,6 +158,7 @@ Public Class StartupManager
         For i As Integer = 0 To UBound(Key.GetValueNames())
             add_item(Key.GetValueNames()(i), "HKCU:RunOnce", Key.GetValue(Key.GetValueNames()(i)).ToString.Trim(""""))
         Next
+        Key.Close()
 
         On Error Resume Next
         Key = Registry.CurrentUser.OpenSubKey("Software\WOW6432Node\Microsoft\Windows\CurrentVersion\RunOnce", True)
@@ -159,6 +166,7 @@ Public Class StartupManager
         For i As Integer = 0 To UBound(Key.GetValueNames())
             add_item(Key.GetValueNames()(i), "HKCU:RunOnce", Key.GetValue(Key.GetValueNames()(i)).ToString.Trim(""""))
         Next
+        Key.Close()
 
         '===============================================================
         Me.Cursor = System.Windows.Forms.Cursors.Default
@@ -197,6 +205,8 @@ Public Class StartupManager
         For Each itm As ListViewItem In lbStartup.Items
             Dim type As String = itm.SubItems(1).Text
             Dim itemName As String = itm.SubItems(0).Text
+            ' add_item shows a key's default value, whose name is "", as Unknown Item.
+            If itemName = translate_string("Unknown Item") Then itemName = ""
             If itm.Selected Then
                 ' The row does not record which key it came from, so the value is deleted from all
                 ' four Run keys.
