@@ -16,7 +16,7 @@ Public Class StartupManager
     ''' Column order is Item, Type, File. It matches str(0..2) and the SubItems indexes used by the
     ''' remove and details handlers.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub StartupManager_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lbStartup.Columns.Clear()
         lbStartup.Columns.Add(translate_string("Item"), 145, HorizontalAlignment.Left)
         lbStartup.Columns.Add(translate_string("Type"), 100, HorizontalAlignment.Left)
@@ -96,7 +96,6 @@ Public Class StartupManager
         ' Error handling is not yet switched on here, so a failure opening or reading this key
         ' ends the scan.
         Key = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
-        Key.GetValueNames()
         For i As Integer = 0 To UBound(Key.GetValueNames())
             ' Trim removes quotes only at the ends: """C:\App\a.exe""" becomes C:\App\a.exe, but
             ' """C:\App\a.exe"" -min" only loses its leading quote.
@@ -110,7 +109,6 @@ Public Class StartupManager
         ' WOW6432Node entries get the same label as the native key, so a row does not record which
         ' key it came from.
         Key = Registry.LocalMachine.OpenSubKey("Software\WOW6432Node\Microsoft\Windows\CurrentVersion\Run", True)
-        Key.GetValueNames()
         For i As Integer = 0 To UBound(Key.GetValueNames())
             add_item(Key.GetValueNames()(i), "HKLM:Run", Key.GetValue(Key.GetValueNames()(i)).ToString.Trim(""""))
         Next
@@ -118,7 +116,6 @@ Public Class StartupManager
 
         On Error Resume Next
         Key = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
-        Key.GetValueNames()
         For i As Integer = 0 To UBound(Key.GetValueNames())
             add_item(Key.GetValueNames()(i), "HKCU:Run", Key.GetValue(Key.GetValueNames()(i)).ToString.Trim(""""))
         Next
@@ -126,7 +123,6 @@ Public Class StartupManager
 
         On Error Resume Next
         Key = Registry.CurrentUser.OpenSubKey("Software\WOW6432Node\Microsoft\Windows\CurrentVersion\Run", True)
-        Key.GetValueNames()
         For i As Integer = 0 To UBound(Key.GetValueNames())
             add_item(Key.GetValueNames()(i), "HKCU:Run", Key.GetValue(Key.GetValueNames()(i)).ToString.Trim(""""))
         Next
@@ -138,7 +134,6 @@ Public Class StartupManager
 
         On Error Resume Next
         Key = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\RunOnce", True)
-        Key.GetValueNames()
         For i As Integer = 0 To UBound(Key.GetValueNames())
             add_item(Key.GetValueNames()(i), "HKLM:RunOnce", Key.GetValue(Key.GetValueNames()(i)).ToString.Trim(""""))
         Next
@@ -146,7 +141,6 @@ Public Class StartupManager
 
         On Error Resume Next
         Key = Registry.LocalMachine.OpenSubKey("Software\WOW6432Node\Microsoft\Windows\CurrentVersion\RunOnce", True)
-        Key.GetValueNames()
         For i As Integer = 0 To UBound(Key.GetValueNames())
             add_item(Key.GetValueNames()(i), "HKLM:RunOnce", Key.GetValue(Key.GetValueNames()(i)).ToString.Trim(""""))
         Next
@@ -154,7 +148,6 @@ Public Class StartupManager
 
         On Error Resume Next
         Key = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\RunOnce", True)
-        Key.GetValueNames()
         For i As Integer = 0 To UBound(Key.GetValueNames())
             add_item(Key.GetValueNames()(i), "HKCU:RunOnce", Key.GetValue(Key.GetValueNames()(i)).ToString.Trim(""""))
         Next
@@ -162,7 +155,6 @@ Public Class StartupManager
 
         On Error Resume Next
         Key = Registry.CurrentUser.OpenSubKey("Software\WOW6432Node\Microsoft\Windows\CurrentVersion\RunOnce", True)
-        Key.GetValueNames()
         For i As Integer = 0 To UBound(Key.GetValueNames())
             add_item(Key.GetValueNames()(i), "HKCU:RunOnce", Key.GetValue(Key.GetValueNames()(i)).ToString.Trim(""""))
         Next
