@@ -13,7 +13,7 @@ Public Class HiddenForm
     Private show_negative_update_result As Boolean = False
     Private Declare Function InternetCheckConnection Lib "wininet.dll" Alias "InternetCheckConnectionA" (ByVal lpszUrl As String, ByVal dwFlags As Integer, ByVal dwReserved As Integer) As Boolean
     
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub HiddenForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim parameter As String = Nothing
         Try
             Dim MyCommandLineArgs() As String
@@ -66,11 +66,11 @@ Public Class HiddenForm
                 Dim myStream As Stream = myRequest.GetResponse().GetResponseStream()
                 util.DeleteIfPermitted(ScriptsDir & "\" & newScriptName)
                 Dim bw As New BinaryWriter(New FileStream(ScriptsDir & "\" & newScriptName, FileMode.OpenOrCreate))
-                Dim purr As Byte() = New Byte(4096) {}
-                Dim got_something As Integer = myStream.Read(purr, 0, 4096)
+                Dim buffer As Byte() = New Byte(4096) {}
+                Dim got_something As Integer = myStream.Read(buffer, 0, 4096)
                 While (got_something > 0)
-                    bw.Write(purr, 0, got_something)
-                    got_something = myStream.Read(purr, 0, 4096)
+                    bw.Write(buffer, 0, got_something)
+                    got_something = myStream.Read(buffer, 0, 4096)
                 End While
                 myStream.Close()
                 bw.Close()
@@ -101,12 +101,12 @@ Public Class HiddenForm
             Dim a_myRequest As WebRequest = WebRequest.Create(a_url)
             Dim a_myStream As Stream = a_myRequest.GetResponse().GetResponseStream()
             Dim a_bw As New BinaryWriter(New FileStream(My.Computer.FileSystem.SpecialDirectories.Temp & "\version.tag", FileMode.OpenOrCreate))
-            Dim a_puff As Byte() = New Byte(4096) {}
-            Dim a_gotsomething As Integer = a_myStream.Read(a_puff, 0, 4096)
+            Dim a_buffer As Byte() = New Byte(4096) {}
+            Dim a_gotsomething As Integer = a_myStream.Read(a_buffer, 0, 4096)
 
             While (a_gotsomething > 0)
-                a_bw.Write(a_puff, 0, a_gotsomething)
-                a_gotsomething = a_myStream.Read(a_puff, 0, 4096)
+                a_bw.Write(a_buffer, 0, a_gotsomething)
+                a_gotsomething = a_myStream.Read(a_buffer, 0, 4096)
             End While
 
             a_myStream.Close()
@@ -123,7 +123,7 @@ Public Class HiddenForm
         Dim contents As String
 
         While sr.Peek > -1
-            contents = sr.ReadLine.ToString
+            contents = sr.ReadLine
 
             If Not contents.Length = version_number.Length Then End
 
@@ -148,15 +148,15 @@ Public Class HiddenForm
     Private Sub submit_anon_stats()
         If (InternetConnectionAvailable() = False) Then End
 
-        Dim VB As New Microsoft.VisualBasic.Devices.ComputerInfo()
+        Dim computerInfo As New Microsoft.VisualBasic.Devices.ComputerInfo()
         Dim bufferFilePath As String = aPath & "\" & util.AES_Encrypt(System.Environment.MachineName, "YOUR_MACHINE_KEY") & DateTime.Today.ToString("yyyyMMdd") & util.AES_Encrypt(System.Environment.UserName, "YOUR_USER_KEY") & ".stat", ftpServerParent As String = "shadbhcbdeshcbned" & "\"
 
         Dim bufferFile As TextWriter = File.AppendText(bufferFilePath)
         bufferFile.WriteLine("Created=" & DateTime.Today)
-        bufferFile.WriteLine("Memory=" & VB.TotalPhysicalMemory)
-        bufferFile.WriteLine("OSName=" & VB.OSFullName)
-        bufferFile.WriteLine("OSVersion=" & VB.OSVersion)
-        bufferFile.WriteLine("OSPlatform=" & VB.OSPlatform)
+        bufferFile.WriteLine("Memory=" & computerInfo.TotalPhysicalMemory)
+        bufferFile.WriteLine("OSName=" & computerInfo.OSFullName)
+        bufferFile.WriteLine("OSVersion=" & computerInfo.OSVersion)
+        bufferFile.WriteLine("OSPlatform=" & computerInfo.OSPlatform)
         bufferFile.WriteLine("AppVersion=" & version_number)
         bufferFile.Close()
 
